@@ -437,7 +437,7 @@ Public Class frmAdminFirebird
         Dim l_NewCount As Integer = 1
         ' Backups are searched in the folder in txDatabaseFile, but written next to the alias
         ' file.
-        Dim l_saves As String() = IO.Directory.GetFiles(txDatabaseFile.Text, "*.SAVE.*")
+        Dim l_saves As String() = IO.Directory.GetFiles(txDatabaseFile.Text, "*.save.*")
         If l_saves.Length > 0 Then
             For Each l_filename In l_saves
                 ' Val reads the text after the last dot. "FRILODB.4.FFD.save.007" gives 7, and the

@@ -52,7 +52,9 @@ Public MustInherit Class WindowFixture
 
     Protected ReadOnly Property AliasPath As String
         Get
-            Return New clsFirebirdAdmin(InstallFolder, "databases.conf").AliasInfoFromFile()
+            Dim l_programFolder As String = Path.Combine(InstallFolder, "bin")
+            If Not Directory.Exists(l_programFolder) Then l_programFolder = InstallFolder
+            Return New clsFirebirdAdmin(l_programFolder, "databases.conf").AliasInfoFromFile()
         End Get
     End Property
 
