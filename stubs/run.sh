@@ -8,7 +8,7 @@
 set -e
 top=$(cd "$(dirname "$0")/.." && pwd)
 work=${JALDANEX_WORK:-$top/work}
-mkdir -p "$work/drivers/etc" "$work/www/Data" "$work/www/Release/German" "$work/registry" "$work/tls"
+mkdir -p "$work/drivers/etc" "$work/www/Data" "$work/www/Release/German" "$work/registry"
 work=$(cd "$work" && pwd)
 [ -f "$work/drivers/etc/services" ] || cp /etc/services "$work/drivers/etc/services"
 
@@ -26,8 +26,11 @@ for name in $(sed -n 's/.*_defaultDB = "\([^"]*\)".*/\1/p' "$top/src/frmAdminFir
 done
 printf '%%PDF-1.4\n%% placeholder help\n' > "$work/www/Release/German/InstallationFirebird.pdf"
 
-# HTTPS for both names: a CA made here, trusted by Mono for this user.
-(cd "$work/tls"
+# HTTPS for both names: a CA made on the first run, trusted by Mono for this user (cert-sync keeps
+# only the certificates that it is given, so every run shares it).
+tls=${XDG_CONFIG_HOME:-$HOME/.config}/jaldanex-stand-in-tls
+mkdir -p "$tls"
+(cd "$tls"
 if [ ! -f server.pem ]; then
     openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=stand-in CA" -keyout ca.key -out ca.crt 2>/dev/null
     openssl req -newkey rsa:2048 -nodes -subj "/CN=download.example" -keyout server.key -out server.csr 2>/dev/null
@@ -39,7 +42,7 @@ cert-sync --quiet --user ca.crt)
 port=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
 python3 -m http.server "$port" --bind 127.0.0.1 --directory "$work/www" >"$work/www.log" 2>&1 &
 pids=$!
-socat openssl-listen:443,cert="$work/tls/server.pem",verify=0,fork,reuseaddr,bind=127.0.0.1 tcp:127.0.0.1:"$port" 2>"$work/socat.log" &
+socat openssl-listen:443,cert="$tls/server.pem",verify=0,fork,reuseaddr,bind=127.0.0.1 tcp:127.0.0.1:"$port" 2>"$work/socat.log" &
 pids="$pids $!"
 trap 'kill $pids 2>/dev/null' EXIT
 trap 'exit 1' INT TERM
