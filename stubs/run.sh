@@ -13,8 +13,8 @@ work=$(cd "$work" && pwd)
 [ -f "$work/drivers/etc/services" ] || cp /etc/services "$work/drivers/etc/services"
 
 # The service manager and the setup programs.
-dotnet build -nologo -v q "$top/stubs/ServiceProcess" >/dev/null
-dotnet build -nologo -v q "$top/stubs/FirebirdSetup" >/dev/null
+dotnet build -nologo -v q "$top/stubs/ServiceProcess"
+dotnet build -nologo -v q "$top/stubs/FirebirdSetup"
 
 # What the download and release servers serve: the setups and default databases that the window
 # names, and a placeholder help PDF.
@@ -54,7 +54,7 @@ export MONO_PATH="$top/stubs/ServiceProcess/bin/Debug/net48"
 export MONO_REGISTRY_PATH="$work/registry"
 export XDG_DATA_HOME="$work/data"
 if [ $# -eq 0 ]; then
-    dotnet build -nologo -v q "$top/src" >/dev/null
+    dotnet build -nologo -v q "$top/src"
     set -- mono "$top/src/bin/Debug/net48/JaldaNex.exe"
     cd "$work"
 fi
