@@ -14,21 +14,21 @@ Public Class clsFirebirdAdmin
     Const _DatabaseExtension As String = ".FFD"
     Const _DefaultPort As Integer = 3050
 
-    Dim _firebirdFolder As String
     Dim _aliasFile As String
+    Dim _firebirdConf As String
 
     ''' <param name="p_installPath">The folder of the server's program.</param>
     ''' <param name="p_aliasFileName">databases.conf or aliases.conf. A 2.5 install always uses
     ''' aliases.conf.</param>
     Public Sub New(ByVal p_installPath As String, ByVal p_aliasFileName As String)
+        Dim l_firebirdFolder As String = p_installPath
         Is25Firebird = File.Exists(Path.Combine(p_installPath, "fbserver.exe"))
         If Is25Firebird Then
-            _firebirdFolder = Path.GetDirectoryName(p_installPath.TrimEnd(Path.DirectorySeparatorChar))
-            _aliasFile = Path.Combine(_firebirdFolder, "aliases.conf")
-        Else
-            _firebirdFolder = p_installPath
-            _aliasFile = Path.Combine(_firebirdFolder, p_aliasFileName)
+            l_firebirdFolder = Path.GetDirectoryName(p_installPath.TrimEnd(Path.DirectorySeparatorChar))
+            p_aliasFileName = "aliases.conf"
         End If
+        _aliasFile = Path.Combine(l_firebirdFolder, p_aliasFileName)
+        _firebirdConf = Path.Combine(l_firebirdFolder, "firebird.conf")
     End Sub
 
     Public ReadOnly Property Is25Firebird As Boolean
@@ -79,7 +79,7 @@ Public Class clsFirebirdAdmin
     ''' RemoteServicePort of firebird.conf; 3050 where the line is missing or commented out.
     ''' </summary>
     Public Function GetFirebirdRunningPort() As Integer
-        For Each l_line As String In File.ReadAllLines(Path.Combine(_firebirdFolder, "firebird.conf"))
+        For Each l_line As String In File.ReadAllLines(_firebirdConf)
             Dim l_parts As String() = l_line.Split("="c)
             If l_parts.Length = 2 AndAlso l_parts(0).Trim.Equals("RemoteServicePort", StringComparison.OrdinalIgnoreCase) Then
                 Return CInt(l_parts(1).Trim)
@@ -89,7 +89,7 @@ Public Class clsFirebirdAdmin
     End Function
 
     Public Sub EditFirebirdConfiguration()
-        globalsAdmin.ShowDataWithNotepad(Path.Combine(_firebirdFolder, "firebird.conf"))
+        globalsAdmin.ShowDataWithNotepad(_firebirdConf)
     End Sub
 
 End Class
