@@ -52,8 +52,7 @@ Public MustInherit Class WindowFixture
 
     Protected ReadOnly Property AliasPath As String
         Get
-            Dim l_programFolder As String = Path.Combine(InstallFolder, "bin")
-            If Not Directory.Exists(l_programFolder) Then l_programFolder = InstallFolder
+            Dim l_programFolder As String = globalsAdmin.GetServicesExecutablePath(globalsAdmin.GetServicesList(1).Single())
             Return New clsFirebirdAdmin(l_programFolder, "databases.conf").AliasInfoFromFile()
         End Get
     End Property
