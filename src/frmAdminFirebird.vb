@@ -13,12 +13,12 @@ Public Class frmAdminFirebird
     Const _text_OverWriteDatabase_german = "Die Zennelia Datenbank ist bereits vorhanden - überschreiben?"
 
     Const _text_SelectAliasFolder_english = "Select a suitable folder for the zennelia database"
-    Const _text_moreThanOneServer_english = "Mehr als ein Firebird Server gefunden - keine Administration möglich"
-    Const _text_noFurtherAction_english = "Keine weitere Aktion erforderlich"
-    Const _text_startFirdbirdService_english = "Bitte starten Sie den Firebird Dienst"
-    Const _text_unknownFirebirdStatus_english = "Unbekannter Status- prüfen Sie den Firebird Dienst"
+    Const _text_moreThanOneServer_english = "More than one Firebird server found - no administration possible"
+    Const _text_noFurtherAction_english = "No further action required"
+    Const _text_startFirdbirdService_english = "Please start the Firebird service"
+    Const _text_unknownFirebirdStatus_english = "Unknown status - check the Firebird service"
     Const _text_PathDoesNotExist_english = "Database Path defined in Alias does not exist"
-    Const _text_DefaultDatabaseInstallationFailed_english = "Installation der Zennelia Default Datenbank fehlgeschlagen"
+    Const _text_DefaultDatabaseInstallationFailed_english = "Installation of the Zennelia default database failed"
     Const _text_OverWriteDatabase_english = "Zennelia database already exists - overwrite?"
 
     Dim _text_SelectAliasFolder As String
@@ -429,15 +429,15 @@ Public Class frmAdminFirebird
         Dim l_firebird As New clsFirebirdAdmin(_firebirdInstallPath, _firebirdConfig)
         Dim l_aliasDB As String = l_firebird.AliasInfoFromFile()
         If System.IO.File.Exists(l_aliasDB) Then
-            Dim l_result As MsgBoxResult = MsgBox("Es ist bereits eine Datenbank vorhanden - überschreiben?", MsgBoxStyle.YesNo)
+            Dim l_result As MsgBoxResult = MsgBox(_text_OverWriteDatabase, MsgBoxStyle.YesNo)
             ' Only No aborts. The existing file is moved to a numbered backup, not deleted.
             If l_result = MsgBoxResult.No Then Exit Sub
         End If
 
         Dim l_NewCount As Integer = 1
         ' Backups are searched in the folder in txDatabaseFile, but written next to the alias
-        ' file.
-        Dim l_saves As String() = IO.Directory.GetFiles(txDatabaseFile.Text, "*.save.*")
+        ' file. A missing folder holds none.
+        Dim l_saves As String() = If(IO.Directory.Exists(txDatabaseFile.Text), IO.Directory.GetFiles(txDatabaseFile.Text, "*.save.*"), New String() {})
         If l_saves.Length > 0 Then
             For Each l_filename In l_saves
                 ' Val reads the text after the last dot. "FRILODB.4.FFD.save.007" gives 7, and the

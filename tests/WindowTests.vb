@@ -36,7 +36,7 @@ Public Class WindowTests
         l_window.FirebirdCheckServer()
         Assert.True(l_window.rbInstalledStopped.Checked)
         Assert.True(l_window.cmdFirebirdServiceStart.Enabled)
-        Assert.Equal("Bitte starten Sie den Firebird Dienst", l_window.StatusInfo.Text)
+        Assert.Equal("Please start the Firebird service", l_window.StatusInfo.Text)
 
         SetStatus(l_server, 2)
         l_window.FirebirdCheckServer()
@@ -54,7 +54,7 @@ Public Class WindowTests
             l_key.SetValue("ImagePath", Path.Combine(InstallFolder, "firebird.exe"))
         End Using
         l_window.FirebirdCheckServer()
-        Assert.Equal("Mehr als ein Firebird Server gefunden - keine Administration möglich", l_window.StatusInfo.Text)
+        Assert.Equal("More than one Firebird server found - no administration possible", l_window.StatusInfo.Text)
         Assert.False(l_window.cmdSetDBFilename.Enabled)
     End Sub
 
@@ -129,13 +129,18 @@ Public Class WindowTests
         Assert.Equal("work", File.ReadAllText(l_database))
 
         Dim l_questions As List(Of String) = AnswerDialogs(Sub() l_window.cmdResetToDefaultDB.PerformClick(), "Yes")
-        Assert.Equal({"Es ist bereits eine Datenbank vorhanden - überschreiben?"}, l_questions)
+        Assert.Equal({"Zennelia database already exists - overwrite?"}, l_questions)
         Assert.Equal("work", File.ReadAllText(l_database & ".save.001"))
         Assert.Equal("", File.ReadAllText(l_database))
 
         AnswerDialogs(Sub() l_window.cmdResetToDefaultDB.PerformClick(), "Yes")
         Assert.True(File.Exists(l_database & ".save.002"))
         Assert.True(File.Exists(l_database))
+
+        ' With the alias folder gone, the reset ends in the failure message.
+        Directory.Delete(DatabaseFolder, True)
+        Dim l_messages As List(Of String) = AnswerDialogs(Sub() l_window.cmdResetToDefaultDB.PerformClick())
+        Assert.Contains("Installation of the Zennelia default database failed", l_messages)
     End Sub
 
     <Fact>
@@ -148,7 +153,7 @@ Public Class WindowTests
         ' The alias folder is gone, so the downloaded database cannot be copied there.
         Directory.Delete(DatabaseFolder, True)
         Dim l_messages As List(Of String) = AnswerDialogs(Sub() l_window.FirebirdCheckServer())
-        Assert.Contains("Installation der Zennelia Default Datenbank fehlgeschlagen", l_messages)
+        Assert.Contains("Installation of the Zennelia default database failed", l_messages)
     End Sub
 
     <Fact>
