@@ -45,7 +45,7 @@ Public Class clsFirebirdAdmin
     End Sub
 
     ''' <summary>
-    ''' The database path of the program's entry; "" when the alias file holds none.
+    ''' The database path of the program's entry; Nothing when the alias file holds none.
     ''' </summary>
     Public Function AliasInfoFromFile() As String
         If File.Exists(_aliasFile) Then
@@ -54,7 +54,7 @@ Public Class clsFirebirdAdmin
                 If l_path IsNot Nothing Then Return l_path
             Next
         End If
-        Return ""
+        Return Nothing
     End Function
 
     ''' <summary>

@@ -51,7 +51,7 @@ Public Class AdminTests
         Dim l_aliasFile As String = Path.Combine(WorkFolder, "databases.conf")
         File.WriteAllLines(l_aliasFile, {"# aliases", "employee = /db/employee.fdb"})
         Dim l_firebird As New clsFirebirdAdmin(WorkFolder, "databases.conf")
-        Assert.Equal("", l_firebird.AliasInfoFromFile())
+        Assert.Null(l_firebird.AliasInfoFromFile())
 
         l_firebird.AliasInfoToFile("/one/DATA.FFD")
         l_firebird.AliasInfoToFile("/two/DATA.FFD")

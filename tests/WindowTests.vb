@@ -154,6 +154,10 @@ Public Class WindowTests
         Directory.Delete(DatabaseFolder, True)
         Dim l_messages As List(Of String) = AnswerDialogs(Sub() l_window.FirebirdCheckServer())
         Assert.Contains("Installation of the Zennelia default database failed", l_messages)
+
+        ' An alias file without the program's entry is told at the start.
+        File.WriteAllText(Path.Combine(InstallFolder, "databases.conf"), "")
+        Assert.Contains("No entries found in alias file", AnswerDialogs(Sub() ShowWindow()))
     End Sub
 
     <Fact>
