@@ -6,7 +6,7 @@ Public Class frmAdminFirebird
     Const _text_SelectAliasFolder_german = "Wählen Sie ein Verzeichnis für die Zennelia Datenbank"
     Const _text_moreThanOneServer_german = "Mehr als ein Firebird Server gefunden - keine Administration möglich"
     Const _text_noFurtherAction_german = "Keine weitere Aktion erforderlich"
-    Const _text_startFirdbirdService_german = "Bitte starten Sie den Firebird Dienst"
+    Const _text_startFirebirdService_german = "Bitte starten Sie den Firebird Dienst"
     Const _text_unknownFirebirdStatus_german = "Unbekannter Status- prüfen Sie den Firebird Dienst"
     Const _text_PathDoesNotExist_german = "Verzeichnis im Alias ist nicht vorhanden"
     Const _text_DefaultDatabaseInstallationFailed_german = "Installation der Zennelia Default Datenbank fehlgeschlagen"
@@ -15,7 +15,7 @@ Public Class frmAdminFirebird
     Const _text_SelectAliasFolder_english = "Select a suitable folder for the zennelia database"
     Const _text_moreThanOneServer_english = "More than one Firebird server found - no administration possible"
     Const _text_noFurtherAction_english = "No further action required"
-    Const _text_startFirdbirdService_english = "Please start the Firebird service"
+    Const _text_startFirebirdService_english = "Please start the Firebird service"
     Const _text_unknownFirebirdStatus_english = "Unknown status - check the Firebird service"
     Const _text_PathDoesNotExist_english = "Database Path defined in Alias does not exist"
     Const _text_DefaultDatabaseInstallationFailed_english = "Installation of the Zennelia default database failed"
@@ -24,7 +24,7 @@ Public Class frmAdminFirebird
     Dim _text_SelectAliasFolder As String
     Dim _text_moreThanOneServer As String
     Dim _text_noFurtherAction As String
-    Dim _text_startFirdbirdService As String
+    Dim _text_startFirebirdService As String
     Dim _text_unknownFirebirdStatus As String
     Dim _text_PathDoesNotExist As String
     Dim _text_DefaultDatabaseInstallationFailed As String
@@ -110,7 +110,7 @@ Public Class frmAdminFirebird
             _text_SelectAliasFolder = _text_SelectAliasFolder_german
             _text_unknownFirebirdStatus = _text_unknownFirebirdStatus_german
             _text_OverWriteDatabase = _text_OverWriteDatabase_german
-            _text_startFirdbirdService = _text_startFirdbirdService_german
+            _text_startFirebirdService = _text_startFirebirdService_german
 
             Me.Text = "Administration des Firebird Server"
             Me.lbDatabasePath.Text = "Pfad zur Datenbankdatei"
@@ -139,7 +139,7 @@ Public Class frmAdminFirebird
             _text_SelectAliasFolder = _text_SelectAliasFolder_english
             _text_unknownFirebirdStatus = _text_unknownFirebirdStatus_english
             _text_OverWriteDatabase = _text_OverWriteDatabase_english
-            _text_startFirdbirdService = _text_startFirdbirdService_english
+            _text_startFirebirdService = _text_startFirebirdService_english
         End If
         ' Setting the index fires SelectedIndexChanged, so the version file names are set before
         ' FirebirdCheckServer runs.
@@ -197,7 +197,7 @@ Public Class frmAdminFirebird
                             rbInstalledStopped.Checked = True
                             cmdFirebirdServiceStop.Enabled = False
                             cmdFirebirdServiceStart.Enabled = True
-                            StatusInfo.Text = _text_startFirdbirdService
+                            StatusInfo.Text = _text_startFirebirdService
                             l_firebirdRunning = l_service
                         Case ServiceControllerStatus.Running
                             rbInstalledAndRunning.Checked = True
