@@ -164,7 +164,7 @@ Public Class frmAdminFirebird
     ''' registers the port.
     ''' </summary>
     Sub FirebirdCheckServer()
-        Dim l_firebirdRunning As ServiceController = Nothing
+        Dim l_firebirdService As ServiceController = Nothing
         Dim l_FirebirdServices As List(Of ServiceController) = globalsAdmin.GetServicesList(1)
         If l_FirebirdServices.Count = 0 Then
             cmdInstallFirebird.Enabled = True
@@ -198,18 +198,18 @@ Public Class frmAdminFirebird
                             cmdFirebirdServiceStop.Enabled = False
                             cmdFirebirdServiceStart.Enabled = True
                             StatusInfo.Text = _text_startFirebirdService
-                            l_firebirdRunning = l_service
+                            l_firebirdService = l_service
                         Case ServiceControllerStatus.Running
                             rbInstalledAndRunning.Checked = True
                             cmdInstallFirebird.Enabled = False
                             cmdFirebirdServiceStart.Enabled = False
                             cmdFirebirdServiceStop.Enabled = True
                             StatusInfo.Text = _text_noFurtherAction
-                            l_firebirdRunning = l_service
+                            l_firebirdService = l_service
                         Case Else
                             rbInstalledDeactivated.Checked = True
                             StatusInfo.Text = _text_unknownFirebirdStatus
-                            l_firebirdRunning = l_service
+                            l_firebirdService = l_service
                     End Select
                 Next
             Catch ex As Exception
@@ -219,7 +219,7 @@ Public Class frmAdminFirebird
             End Try
 
             If rbNotInstalled.Checked = False Then
-                _firebirdInstallPath = globalsAdmin.GetServicesExecutablePath(l_firebirdRunning)
+                _firebirdInstallPath = globalsAdmin.GetServicesExecutablePath(l_firebirdService)
 
                 ' Must follow the install path lookup. A folder chosen before installing is only
                 ' written to the alias file here.
