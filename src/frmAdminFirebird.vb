@@ -285,7 +285,6 @@ Public Class frmAdminFirebird
     Private Sub cmdWindowsServices_Click(sender As Object, e As EventArgs) Handles cmdWindowsServices.Click
         Dim l_process As New Process With {.StartInfo = New ProcessStartInfo With {.FileName = "services.msc"}}
         l_process.Start()
-        Exit Sub
 
     End Sub
 
@@ -407,9 +406,8 @@ Public Class frmAdminFirebird
                 'download and install empty
 
                 Try
-                    Dim l_DatabaseDestination As String = l_path
                     ' Overwrites an existing file at the alias path.
-                    System.IO.File.Copy(l_defaultDBLocalPath, l_DatabaseDestination, True)
+                    System.IO.File.Copy(l_defaultDBLocalPath, l_path, True)
                     Return True
                 Catch ex As Exception
                     MsgBox(_text_DefaultDatabaseInstallationFailed)
